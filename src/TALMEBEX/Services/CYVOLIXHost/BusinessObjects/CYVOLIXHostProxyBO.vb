@@ -672,4 +672,198 @@ Namespace TALMEBEX.Services.CYVOLIXHost.BusinessObjects
     End Class
 #End Region
 
+#Region "HeadOfHousehold"
+    ''' <summary>
+    ''' Head of household.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.Runtime.Serialization", "4.0.0.0"), _
+     DataContract(Name:="HeadOfHousehold", [Namespace]:="http://schemas.datacontract.org/2004/07/TALMEBEX.Services.CYVOLIXHost.BusinessObjects")> _
+    Public Class HeadOfHousehold
+        Inherits TALMEBEX.Services.CYVOLIXHost.BusinessObjects.HouseholdMember
+
+    End Class
+#End Region
+
+#Region "CardHolderPerson"
+    ''' <summary>
+    ''' Card holder person.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.Runtime.Serialization", "4.0.0.0"), _
+     DataContract(Name:="CardHolderPerson", [Namespace]:="http://schemas.datacontract.org/2004/07/TALMEBEX.Services.CYVOLIXHost.BusinessObjects")> _
+    Public Class CardHolderPerson
+        Inherits TALMEBEX.Services.CYVOLIXHost.BusinessObjects.HouseholdMember
+
+    End Class
+#End Region
+
+#Region "HouseholdMailingAddress"
+    ''' <summary>
+    ''' Household mailing address.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.Runtime.Serialization", "4.0.0.0"), _
+     DataContract(Name:="HouseholdMailingAddress", [Namespace]:="http://schemas.datacontract.org/2004/07/TALMEBEX.Services.CYVOLIXHost.BusinessObjects")> _
+    Public Class HouseholdMailingAddress
+        Implements IExtensibleDataObject
+
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+
+    End Class
+#End Region
+
+#Region "CardHolderMailingAddress"
+    ''' <summary>
+    ''' Card holder mailing address.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.Runtime.Serialization", "4.0.0.0"), _
+     DataContract(Name:="CardHolderMailingAddress", [Namespace]:="http://schemas.datacontract.org/2004/07/TALMEBEX.Services.CYVOLIXHost.BusinessObjects")> _
+    Public Class CardHolderMailingAddress
+        Implements IExtensibleDataObject
+
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+
+    End Class
+#End Region
+
+#Region "HouseholdBenefitBalance"
+    ''' <summary>
+    ''' Household Benefit Balance
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.Runtime.Serialization", "4.0.0.0"), _
+     DataContract(Name:="HouseholdBenefitBalance", [Namespace]:="http://schemas.datacontract.org/2004/07/TALMEBEX.Services.CYVOLIXHost.BusinessObjects")> _
+    Public Class HouseholdBenefitBalance
+        Implements IExtensibleDataObject
+
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+
+#Region "Properties"
+        ''' <summary>
+        ''' Gets or sets the household id.
+        ''' </summary>
+        ''' <value>The household id.</value>
+        <DataMember()> _
+        Public Property HouseholdID() As String
+
+        ''' <summary>
+        ''' Gets or sets the monthly food benefits.
+        ''' </summary>
+        ''' <value>The monthly food benefits.</value>
+        <DataMember()> _
+        Public Property MonthlyFoodBenefits() As TALMEBEX.Services.CYVOLIXHost.BusinessObjects.MonthlyFoodBenefit()
+#End Region
+
+    End Class
+#End Region
+
+#Region "CardHistoryResult"
+    ''' <summary>
+    ''' Card History Result
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.Runtime.Serialization", "4.0.0.0"), _
+     DataContract(Name:="CardHistoryResult", [Namespace]:="http://schemas.datacontract.org/2004/07/TALMEBEX.Services.CYVOLIXHost.BusinessObjects")> _
+    Public Class CardHistoryResult
+        Implements IExtensibleDataObject
+
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+
+#Region "Properties"
+        ''' <summary>
+        ''' Gets or sets the action code.
+        ''' </summary>
+        ''' <value>The action code.</value>
+        <DataMember()> _
+        Public Property ActionCode() As String
+
+        ''' <summary>
+        ''' Gets or sets the action date.
+        ''' </summary>
+        ''' <value>The action date.</value>
+        <DataMember()> _
+        Public Property ActionDate() As DateTime
+#End Region
+
+    End Class
+#End Region
+
+#Region "EBTHostResponseOfHouseholdBenefitBalanceS_S8MmQeE"
+    ''' <summary>
+    ''' State EBT Host Response, as the host sends it.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.Runtime.Serialization", "4.0.0.0"), _
+     DataContract(Name:="EBTHostResponseOfHouseholdBenefitBalanceS_S8MmQeE", [Namespace]:="http://schemas.datacontract.org/2004/07/TALMEBEX.Services.CYVOLIXHost.BusinessObjects")> _
+    Public Class EBTHostResponseOfHouseholdBenefitBalanceS_S8MmQeE
+        Implements IExtensibleDataObject
+
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+
+#Region "Properties"
+        ''' <summary>
+        ''' Gets or sets the return code.
+        ''' </summary>
+        ''' <value>The return code.</value>
+        <DataMember()> _
+        Public Property ReturnCode() As String
+
+        ''' <summary>
+        ''' Gets or sets the result.
+        ''' </summary>
+        ''' <value>The result.</value>
+        <DataMember()> _
+        Public Property result() As TALMEBEX.Services.CYVOLIXHost.BusinessObjects.HouseholdBenefitBalance
+
+        ''' <summary>
+        ''' Gets or sets the service messages.
+        ''' </summary>
+        ''' <value>The service messages.</value>
+        <DataMember()> _
+        Public Property ServiceMessages() As String()
+#End Region
+
+    End Class
+#End Region
+
+#Region "EBTHostResponseOfArrayOfCardHistoryResultS_S8MmQeE"
+    ''' <summary>
+    ''' State EBT Host Response, as the host sends it.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.Runtime.Serialization", "4.0.0.0"), _
+     DataContract(Name:="EBTHostResponseOfArrayOfCardHistoryResultS_S8MmQeE", [Namespace]:="http://schemas.datacontract.org/2004/07/TALMEBEX.Services.CYVOLIXHost.BusinessObjects")> _
+    Public Class EBTHostResponseOfArrayOfCardHistoryResultS_S8MmQeE
+        Implements IExtensibleDataObject
+
+        Public Property ExtensionData() As System.Runtime.Serialization.ExtensionDataObject Implements System.Runtime.Serialization.IExtensibleDataObject.ExtensionData
+
+#Region "Properties"
+        ''' <summary>
+        ''' Gets or sets the return code.
+        ''' </summary>
+        ''' <value>The return code.</value>
+        <DataMember()> _
+        Public Property ReturnCode() As String
+
+        ''' <summary>
+        ''' Gets or sets the result.
+        ''' </summary>
+        ''' <value>The result.</value>
+        <DataMember()> _
+        Public Property result() As TALMEBEX.Services.CYVOLIXHost.BusinessObjects.CardHistoryResult()
+
+        ''' <summary>
+        ''' Gets or sets the service messages.
+        ''' </summary>
+        ''' <value>The service messages.</value>
+        <DataMember()> _
+        Public Property ServiceMessages() As String()
+#End Region
+
+    End Class
+#End Region
+
 End Namespace

@@ -39,13 +39,14 @@ Namespace Microsoft.Practices.CompositeUI
     End Class
 
     ''' <summary>
-    ''' Items stored under a string id. Adding a second item under a taken id throws.
+    ''' Items stored under a string id. Adding under a taken id replaces the item, so a new login
+    ''' stores its new "SessionID" and each new login sets "SetForLoginAgain" again.
     ''' </summary>
     Public Class ItemCollection
         Private ReadOnly _items As New Dictionary(Of String, Object)()
 
         Public Sub Add(ByVal item As Object, ByVal id As String)
-            _items.Add(id, item)
+            _items(id) = item
         End Sub
 
         Public Function Contains(ByVal id As String) As Boolean

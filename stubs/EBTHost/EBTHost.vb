@@ -43,9 +43,10 @@ End Module
 ''' <summary>
 ''' One benefit account for each income family, with its cards and food benefits. A session id of
 ''' all zeros is no session. Each applied add or update is held as a message of its session and
-''' family, for the resend operations.
+''' family, for the resend operations. Mono sends a thrown untyped FaultException on as it is only
+''' with IncludeExceptionDetailInFaults set; otherwise it answers a fault of its own.
 ''' </summary>
-<ServiceBehavior(InstanceContextMode:=InstanceContextMode.Single)>
+<ServiceBehavior(InstanceContextMode:=InstanceContextMode.Single, IncludeExceptionDetailInFaults:=True)>
 Public Class EBTHostService
     Implements ICDPEBTHostService
 
@@ -76,7 +77,7 @@ Public Class EBTHostService
 
     Private Shared Sub CheckSession(ByVal sessionID As Guid)
         If sessionID = Guid.Empty Then
-            Throw Fault(1, "Session does not exist", "The request carries no session.")
+            Throw Fault(0, "Session does not exist", "The request carries no session.")
         End If
     End Sub
 

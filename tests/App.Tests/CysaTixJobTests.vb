@@ -67,6 +67,50 @@ Public Class CysaTixJobTests
     End Sub
 
     <Fact>
+    Public Sub ReadsBalanceAndHistoryRepliesThatCarryNoMessages()
+        Dim address As Uri = New CYVOLIXHostServiceClient("CYVOLIXHostServiceEndPoint").Endpoint.Address.Uri
+        Dim host As New ServiceHost(New NoMessagesHostService())
+        host.AddServiceEndpoint(GetType(ICDPEBTHostService), New BasicHttpBinding(), address)
+        host.Open()
+        Using host
+            Dim shell As New TestShell(True, True)
+            Dim incfID As Guid = Guid.NewGuid()
+            Dim household As Household = TestShell.NewHousehold()
+            shell.CysaTix.AddEBA(incfID, household, _header)
+            shell.CysaTix.AddCardholderCard(incfID, New CardHolder() With {.CardNumber = "6000800"}, _header)
+
+            Dim balance As EBTHostResponse(Of HouseholdBenefitBalance) = shell.CysaTix.GetBenefitBalance(incfID, Nothing, household.HouseholdID, Nothing, Nothing, Nothing, _header)
+            Dim history As EBTHostResponse(Of List(Of CardHistoryResult)) = shell.CysaTix.GetCardHistory(incfID, "6000800", Date.Today.AddDays(-1), Date.Today.AddDays(1), "P", Nothing, _header)
+
+            Assert.Equal(household.HouseholdID, balance.Result.HouseholdID)
+            Assert.Empty(balance.ServiceMessage)
+            Assert.Equal("0", history.ReturnCode)
+            Assert.Empty(history.ServiceMessage)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The host stand-in, answering its two reads with no service messages at all.
+    ''' </summary>
+    <ServiceBehavior(InstanceContextMode:=InstanceContextMode.Single)>
+    Private Class NoMessagesHostService
+        Inherits EBTHostService
+        Implements ICDPEBTHostService
+
+        Public Shadows Function GetBenefitBalance(ByVal sessionID As Guid, ByVal connectedType As Byte, ByVal incfID As Guid, ByVal uniquebenefitID As Nullable(Of Long), ByVal householdID As String, ByVal cardNumber As String, ByVal searchStartDate As Nullable(Of Date), ByVal searchEndDate As Nullable(Of Date), ByVal messageHeader As MessageHeader) As EBTHostResponseOfHouseholdBenefitBalanceS_S8MmQeE Implements ICDPEBTHostService.GetBenefitBalance
+            Dim reply As EBTHostResponseOfHouseholdBenefitBalanceS_S8MmQeE = MyBase.GetBenefitBalance(sessionID, connectedType, incfID, uniquebenefitID, householdID, cardNumber, searchStartDate, searchEndDate, messageHeader)
+            reply.ServiceMessages = Nothing
+            Return reply
+        End Function
+
+        Public Shadows Function GetCardHistory(ByVal sessionID As Guid, ByVal connectedType As Byte, ByVal incfID As Guid, ByVal cardNumber As String, ByVal searchStartDate As Date, ByVal searchEndDate As Date, ByVal CardholderTypeCode As String, ByVal householdID As String, ByVal messageHeader As MessageHeader) As EBTHostResponseOfArrayOfCardHistoryResultS_S8MmQeE Implements ICDPEBTHostService.GetCardHistory
+            Dim reply As EBTHostResponseOfArrayOfCardHistoryResultS_S8MmQeE = MyBase.GetCardHistory(sessionID, connectedType, incfID, cardNumber, searchStartDate, searchEndDate, CardholderTypeCode, householdID, messageHeader)
+            reply.ServiceMessages = Nothing
+            Return reply
+        End Function
+    End Class
+
+    <Fact>
     Public Sub SetsAPIN()
         Using OpenConnectedHost()
             Dim shell As New TestShell(True, True)

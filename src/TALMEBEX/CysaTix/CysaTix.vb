@@ -309,11 +309,11 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
 
-            ' Only a typed fault whose message reads "Session does not exist", ignoring case,
-            ' leads to a new login. Any other text goes to the helper and is thrown on as a plain
-            ' Exception. The retry after login has no count, so every further session fault logs
-            ' in again. This path needs _workitem to be set.
-            If ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
+            ' Only a typed fault whose message reads "Session does not exist", ignoring case, leads
+            ' to a new login, and only when _workitem is set. Any other text, or no work item, goes
+            ' to the helper and is thrown on as a plain Exception. The retry after login has no
+            ' count, so every further session fault logs in again.
+            If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 ' The flag goes on the root work item, not on this one, and is stored before
                 ' Authenticate runs.
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
@@ -458,7 +458,7 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
 
-            If ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
+            If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
@@ -582,7 +582,7 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
 
-            If ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
+            If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
@@ -705,7 +705,7 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
 
-            If ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
+            If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
@@ -798,9 +798,12 @@ Public Class CysaTix
                 messageHeader)
             result.ReturnCode = serviceResult.ReturnCode
             result.Result = serviceResult.result
-            ' A null ServiceMessages makes the List constructor throw ArgumentNullException. That
-            ' reaches the general handler, which throws it on as a plain Exception with no retry.
-            result.ServiceMessage = New List(Of String)(serviceResult.ServiceMessages)
+            ' A reply with no service messages gets an empty list.
+            If serviceResult.ServiceMessages IsNot Nothing Then
+                result.ServiceMessage = New List(Of String)(serviceResult.ServiceMessages)
+            Else
+                result.ServiceMessage = New List(Of String)
+            End If
             ' Close runs after the copy, so an error during the copy aborts the client instead of
             ' closing it.
             proxyClient.Close()
@@ -837,7 +840,7 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
 
-            If ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
+            If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
@@ -939,7 +942,11 @@ Public Class CysaTix
                 result.Result = New List(Of CardHistoryResult)
             End If
             ' The same null rule for ServiceMessages applies as in GetBenefitBalance.
-            result.ServiceMessage = New List(Of String)(serviceResult.ServiceMessages)
+            If serviceResult.ServiceMessages IsNot Nothing Then
+                result.ServiceMessage = New List(Of String)(serviceResult.ServiceMessages)
+            Else
+                result.ServiceMessage = New List(Of String)
+            End If
             proxyClient.Close()
 
         Catch tEx As TimeoutException
@@ -974,7 +981,7 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
 
-            If ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
+            If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
@@ -1099,7 +1106,7 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
 
-            If ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
+            If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
@@ -1226,7 +1233,7 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
 
-            If ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
+            If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 

@@ -321,10 +321,6 @@ Public Class CysaTix
                 ' authentication service throws here.
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
-                If (_workitem.Items.Contains("SessionID") = True) Then
-                    Dim tmpSessionId As Guid = (CType(_workitem.Items.Get("SessionID"), Guid))
-                End If
-
                 ' The retry passes only the original arguments. It reads "SessionID" from the work
                 ' item again, so it picks up whatever session the login stored.
                 result = Me.AddEBA(incfId, household, messageHeader)
@@ -462,10 +458,6 @@ Public Class CysaTix
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
-                If (_workitem.Items.Contains("SessionID") = True) Then
-                    Dim tmpSessionId As Guid = (CType(_workitem.Items.Get("SessionID"), Guid))
-                End If
-
                 result = Me.AddCardholderCard(incfID, cardHolder, messageheader)
             Else
                 ReThrowException(ex)
@@ -586,10 +578,6 @@ Public Class CysaTix
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
-                If (_workitem.Items.Contains("SessionID") = True) Then
-                    Dim tmpSessionId As Guid = (CType(_workitem.Items.Get("SessionID"), Guid))
-                End If
-
                 result = Me.AddUpdatePIN(incfID, actionCode, cardNumber, encryptedPINBlock, messageHeader)
             Else
                 ReThrowException(ex)
@@ -708,10 +696,6 @@ Public Class CysaTix
             If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
-
-                If (_workitem.Items.Contains("SessionID") = True) Then
-                    Dim tmpSessionId As Guid = (CType(_workitem.Items.Get("SessionID"), Guid))
-                End If
 
                 result = Me.AdjustBenefits(incfID, householdbenefit, messageHeader)
             Else
@@ -843,10 +827,6 @@ Public Class CysaTix
             If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
-
-                If (_workitem.Items.Contains("SessionID") = True) Then
-                    Dim tmpSessionId As Guid = (CType(_workitem.Items.Get("SessionID"), Guid))
-                End If
 
                 ' After a new login, the balance query is run again in full with the same search
                 ' dates.
@@ -985,10 +965,6 @@ Public Class CysaTix
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
 
-                If (_workitem.Items.Contains("SessionID") = True) Then
-                    Dim tmpSessionId As Guid = (CType(_workitem.Items.Get("SessionID"), Guid))
-                End If
-
                 result = Me.GetCardHistory(incfID, cardNumber, searchStartDate, searchEndDate, CardholderTypeCode, householdID, messageHeader)
             Else
                 ReThrowException(ex)
@@ -1109,10 +1085,6 @@ Public Class CysaTix
             If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
-
-                If (_workitem.Items.Contains("SessionID") = True) Then
-                    Dim tmpSessionId As Guid = (CType(_workitem.Items.Get("SessionID"), Guid))
-                End If
 
                 result = Me.UpdateCardholderCard(incfID, actionCode, cardholder, replacementCardNumber, effectiveDate, messageHeader)
             Else
@@ -1236,10 +1208,6 @@ Public Class CysaTix
             If _workitem IsNot Nothing AndAlso ex.Message.Equals("Session does not exist", StringComparison.CurrentCultureIgnoreCase) = True Then
                 _workitem.RootWorkItem.Items.Add(True, "SetForLoginAgain")
                 _workitem.Services.Get(Of IAuthenticationService)(True).Authenticate()
-
-                If (_workitem.Items.Contains("SessionID") = True) Then
-                    Dim tmpSessionId As Guid = (CType(_workitem.Items.Get("SessionID"), Guid))
-                End If
 
 
                 ' As in the other operations, the retry after a new login reads the session again

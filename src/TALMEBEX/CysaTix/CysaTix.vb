@@ -271,12 +271,12 @@ Public Class CysaTix
             ' seconds in all), and then the TimeoutException from the last attempt propagates to
             ' the caller.
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
             ' Nothing here is the enum's zero value, which neither Retry (4) nor Cancel (2)
             ' equals.
-            If result1.Equals(Nothing) = False Then
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -427,10 +427,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -547,10 +547,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -666,10 +666,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -797,10 +797,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -934,10 +934,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1055,10 +1055,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1178,10 +1178,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1308,10 +1308,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1400,10 +1400,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1491,10 +1491,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1578,10 +1578,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1666,10 +1666,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1752,10 +1752,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1839,10 +1839,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -1927,10 +1927,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -2014,10 +2014,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -2100,10 +2100,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -2187,10 +2187,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -2274,10 +2274,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0
@@ -2365,10 +2365,10 @@ Public Class CysaTix
                 proxyClient.Abort()
             End If
             Dim showMsg As Boolean = _timesTried = 10
-            Dim result1 As MsgBoxResult = ReThrowException(tEx, showMsg)
-            If result1.Equals(Nothing) = False Then
+            Dim timeoutMsgBoxResult As MsgBoxResult = ReThrowException(tEx, showMsg)
+            If timeoutMsgBoxResult.Equals(Nothing) = False Then
 
-                If result1.Equals(MsgBoxResult.Retry) Then
+                If timeoutMsgBoxResult.Equals(MsgBoxResult.Retry) Then
                     _timesTried += 1
                     If _timesTried > 10 Then
                         _timesTried = 0

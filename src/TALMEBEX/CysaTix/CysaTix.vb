@@ -2350,7 +2350,7 @@ Public Class CysaTix
     Public Function ResendMessages(ByVal incomeFamilyId As Guid) As Long Implements ICysaTix.ResendMessages
         Dim messageCount As Long = 0
         Dim sessionId As Guid
-        sessionId = New Guid("00000000-0000-0000-0000-000000000000")
+        sessionId = Guid.Empty
         Dim proxyClient As New CYVOLIXHostServiceClient(_endPoint)
         Try
             ' The session argument here is set in this method and is not read from the work item.
